@@ -57,7 +57,7 @@ Module GlobalerCode
             ' of the others. Left on a short or empty string returns what is there without
             ' throwing.
             Select Case True
-                Case Left(DeviceInfoAsText, 5).Contains("VM40") 'Prüfen ob das Gerät korrekt geantwortet hat...
+                Case Left(DeviceInfoAsText, 6).Contains("VM40") 'Prüfen ob das Gerät korrekt geantwortet hat...
                     DeviceInfoAsText = DeviceInfoAsText.Replace("/a", "")
 
                     ' Positions count from after the "/a" removal. A reply shorter than 51

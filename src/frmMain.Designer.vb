@@ -25,12 +25,12 @@ Partial Class frmMain
         Me.components = New System.ComponentModel.Container()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
-        Me.tsMain = New System.Windows.Forms.ToolStrip()
-        Me.tsbLoadData = New System.Windows.Forms.ToolStripButton()
-        Me.tsbSettings = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.tslFilter = New System.Windows.Forms.ToolStripLabel()
-        Me.txtFilter = New System.Windows.Forms.ToolStripTextBox()
+        Me.pnlTop = New System.Windows.Forms.Panel()
+        Me.btnLoadData = New System.Windows.Forms.Button()
+        Me.btnSettings = New System.Windows.Forms.Button()
+        Me.lblFilter = New System.Windows.Forms.Label()
+        Me.txtFilter = New System.Windows.Forms.TextBox()
+        Me.ttMain = New System.Windows.Forms.ToolTip(Me.components)
         Me.dgvDatasets = New System.Windows.Forms.DataGridView()
         Me.colDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colFilename = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -45,42 +45,43 @@ Partial Class frmMain
         Me.colWarnings = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colAlarms = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.bsDatasets = New System.Windows.Forms.BindingSource(Me.components)
-        Me.tsMain.SuspendLayout()
+        Me.pnlTop.SuspendLayout()
         CType(Me.dgvDatasets, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.bsDatasets, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'tsMain
+        'pnlTop
         '
-        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbLoadData, Me.tsbSettings, Me.ToolStripSeparator1, Me.tslFilter, Me.txtFilter})
-        resources.ApplyResources(Me.tsMain, "tsMain")
-        Me.tsMain.Name = "tsMain"
+        Me.pnlTop.Controls.Add(Me.btnLoadData)
+        Me.pnlTop.Controls.Add(Me.btnSettings)
+        Me.pnlTop.Controls.Add(Me.lblFilter)
+        Me.pnlTop.Controls.Add(Me.txtFilter)
+        resources.ApplyResources(Me.pnlTop, "pnlTop")
+        Me.pnlTop.Name = "pnlTop"
         '
-        'tsbLoadData
+        'btnLoadData
         '
-        Me.tsbLoadData.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.tsbLoadData.Name = "tsbLoadData"
-        resources.ApplyResources(Me.tsbLoadData, "tsbLoadData")
+        resources.ApplyResources(Me.btnLoadData, "btnLoadData")
+        Me.btnLoadData.Name = "btnLoadData"
+        Me.ttMain.SetToolTip(Me.btnLoadData, resources.GetString("btnLoadData.ToolTip"))
+        Me.btnLoadData.UseVisualStyleBackColor = True
         '
-        'tsbSettings
+        'btnSettings
         '
-        Me.tsbSettings.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.tsbSettings.Name = "tsbSettings"
-        resources.ApplyResources(Me.tsbSettings, "tsbSettings")
+        resources.ApplyResources(Me.btnSettings, "btnSettings")
+        Me.btnSettings.Name = "btnSettings"
+        Me.btnSettings.UseVisualStyleBackColor = True
         '
-        'ToolStripSeparator1
+        'lblFilter
         '
-        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        '
-        'tslFilter
-        '
-        Me.tslFilter.Name = "tslFilter"
-        resources.ApplyResources(Me.tslFilter, "tslFilter")
+        resources.ApplyResources(Me.lblFilter, "lblFilter")
+        Me.lblFilter.Name = "lblFilter"
         '
         'txtFilter
         '
-        Me.txtFilter.Name = "txtFilter"
         resources.ApplyResources(Me.txtFilter, "txtFilter")
+        Me.txtFilter.Name = "txtFilter"
+        Me.ttMain.SetToolTip(Me.txtFilter, resources.GetString("txtFilter.ToolTip"))
         '
         'dgvDatasets
         '
@@ -184,22 +185,22 @@ Partial Class frmMain
         resources.ApplyResources(Me, "$this")
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.dgvDatasets)
-        Me.Controls.Add(Me.tsMain)
+        Me.Controls.Add(Me.pnlTop)
         Me.Name = "frmMain"
-        Me.tsMain.ResumeLayout(False)
-        Me.tsMain.PerformLayout()
+        Me.pnlTop.ResumeLayout(False)
+        Me.pnlTop.PerformLayout()
         CType(Me.dgvDatasets, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsDatasets, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents tsMain As System.Windows.Forms.ToolStrip
-    Friend WithEvents tsbLoadData As System.Windows.Forms.ToolStripButton
-    Friend WithEvents tsbSettings As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents tslFilter As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents txtFilter As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents pnlTop As System.Windows.Forms.Panel
+    Friend WithEvents btnLoadData As System.Windows.Forms.Button
+    Friend WithEvents btnSettings As System.Windows.Forms.Button
+    Friend WithEvents lblFilter As System.Windows.Forms.Label
+    Friend WithEvents txtFilter As System.Windows.Forms.TextBox
+    Friend WithEvents ttMain As System.Windows.Forms.ToolTip
     Friend WithEvents dgvDatasets As System.Windows.Forms.DataGridView
     Friend WithEvents colDate As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colFilename As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -16,9 +16,10 @@ Public Class frmMain
             Me.Bounds = My.Settings.MainWindowBounds
         End If
 
+        ' Bound after the first load, so that the grid's columns find the table's columns.
+        LoadData()
         bsDatasets.DataSource = dtDatasets
         dgvDatasets.DataSource = bsDatasets
-        LoadData()
     End Sub
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -82,23 +83,30 @@ Public Class frmMain
         Filterupdate()
     End Sub
 
-    Private Sub tsbLoadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbLoadData.Click
+    Private Sub btnLoadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoadData.Click
         Using frm As New frmLoadData
             frm.ShowDialog(Me)
         End Using
     End Sub
 
-    Private Sub tsbSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSettings.Click
+    Private Sub btnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettings.Click
         Using frm As New frmSettings
             frm.ShowDialog(Me)
         End Using
     End Sub
 
-    'Details des Datensatzes in einem eigenen Fenster anzeigen
     Private Sub dgvDatasets_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDatasets.CellDoubleClick
-        If e.RowIndex < 0 Then Return
-        Dim frm As New frmDetail
-        frm.Show()
-        frm.LoadDataSet(CType(bsDatasets(e.RowIndex), DataRowView))
+        If e.RowIndex >= 0 Then ShowDetails(CType(bsDatasets(e.RowIndex), DataRowView))
     End Sub
+
+    'Details des Datensatzes in einem eigenen Fenster anzeigen
+    Friend Function ShowDetails(ByVal drvDataset As DataRowView) As frmDetail
+        Dim frm As New frmDetail
+        ' Mono's DataGridView makes its columns anew when its window is made, so the window is made
+        ' before LoadDataSet sets the columns up.
+        Dim hGrid As IntPtr = frm.dgvMeasurements.Handle
+        frm.LoadDataSet(drvDataset)
+        frm.Show()
+        Return frm
+    End Function
 End Class

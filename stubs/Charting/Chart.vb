@@ -94,7 +94,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             hitLast = hit
             Dim args As New ToolTipEventArgs(If(hit, New HitTestResult()))
             RaiseEvent GetToolTipText(Me, args)
-            tip.SetToolTip(Me, args.Text)
+            If String.IsNullOrEmpty(args.Text) Then
+                tip.Hide(Me)
+            Else
+                tip.Show(args.Text, Me, e.X + 12, e.Y + 12)
+            End If
         End Sub
 
         Private Function IsShown(s As Series) As Boolean
