@@ -49,7 +49,7 @@ Public Class frmMain
     Friend Sub Filterupdate()
         ' Quotes are doubled and the wildcards and brackets of the filter syntax are bracketed, so
         ' the text is matched literally.
-        Dim strText As String = txtFilter.Text.Replace("[", "[[]").Replace("]", "[]]").Replace("*", "[*]").Replace("%", "[%]").Replace("'", "''")
+        Dim strText As String = System.Text.RegularExpressions.Regex.Replace(txtFilter.Text, "[\[\]*%]", "[$0]").Replace("'", "''")
         If strText = "" Then
             bsDatasets.Filter = ""
         Else

@@ -132,6 +132,7 @@ Friend Module TestSupport
         p.Kill()
         p.WaitForExit()
         File.Delete(port)
+        File.Delete(port & ".other")
     End Sub
 
 End Module

@@ -1,0 +1,157 @@
+' The main window, the settings, and the scan and import through the meter stand-in.
+Public Class WindowTests
+    Implements IDisposable
+
+    Private Const Port As String = "/dev/ttyUSB0"
+
+    Private Const Memory As String =
+        "device: VM40A | Site Meter North | V 2.10 | 104233 | Mar 2021" & vbLf &
+        "file: 0001 | BRIDGE_NORTH | 05.03.21 14:07:09 | DIN 4150-3 | Building, short-term | 1-315Hz | Time+Trigger" & vbLf &
+        "record: 05.03.21 14:07:09 | 0.125 | 0.080 | 0.210 | mm/s | 12 | (T)" & vbLf &
+        "record: 05.03.21 14:08:09 | 1.950 | 0.640 | 2.310 | mm/s | 18 | 0-W" & vbLf &
+        "record: 05.03.21 14:08:41 | 4.020 | OVERL | 5.600 | mm/s | ??? | 0-A" & vbLf &
+        "file: 0002 | CRANE_TRACK | 06.03.21 08:00:00 | Sum value | Machine, long-term | 1-80Hz | Time" & vbLf &
+        "record: 06.03.21 08:00:00 | 0.310 | m/s² | 40 | (T)" & vbLf &
+        "record: 06.03.21 08:10:00 | 1.730 | m/s² | 42 | W-A" & vbLf &
+        "file: 0003 | EMPTY_SLOT | none | DIN 4150-3 | Building, short-term | 1-315Hz | Trigger" & vbLf
+
+    Public Sub New()
+        NewDatabase()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub SettingsShowTheStoredCompanyAndWindowModeAndOkStoresWhatWasTyped()
+        Settings.Company = "Acme Vibration Ltd"
+        Settings.CompanyTown = "Springfield"
+        Settings.MaximizedWindow = True
+        Using frm As New Global.VM40MDB.frmSettings
+            frm.Show()
+            Assert.Equal("Acme Vibration Ltd", frm.txtCompany.Text)
+            Assert.Equal("Springfield", frm.txtCompanyTown.Text)
+            Assert.True(frm.rbMaximized.Checked)
+            Assert.False(frm.rbLastSize.Checked)
+
+            frm.txtCompanyEmail.Text = "info@acme.example"
+            frm.rbLastSize.Checked = True
+            frm.btnOK.PerformClick()
+        End Using
+        Assert.Equal("info@acme.example", Settings.CompanyEmail)
+        Assert.False(Settings.MaximizedWindow)
+    End Sub
+
+    <Fact>
+    Public Sub MainListShowsNewestFirstAndKeepsPlaceAndCommentEditedInDetails()
+        StoreBridge()
+        StoreCrane()
+        Dim frmDetail As Global.VM40MDB.frmDetail = OpenDetails("BRIDGE_NORTH")
+        Dim grid As DataGridView = MainForm().dgvDatasets
+        Assert.Equal(2, grid.Rows.Count)
+        Assert.Equal("CRANE_TRACK", grid.Rows(0).Cells(MainForm().colFilename.Index).Value)
+
+        frmDetail.txtPlace.Text = "Pier 3"
+        frmDetail.txtComment.Text = "Night shift"
+        frmDetail.btnOK.PerformClick()
+        Assert.Equal("Pier 3", Sql("SELECT Place FROM Datasets WHERE Filename = 'BRIDGE_NORTH'"))
+        Assert.Equal("Night shift", Sql("SELECT Comment FROM Datasets WHERE Filename = 'BRIDGE_NORTH'"))
+        Assert.Equal(DBNull.Value, Sql("SELECT Place FROM Datasets WHERE Filename = 'CRANE_TRACK'"))
+    End Sub
+
+    <Fact>
+    Public Sub FilterMatchesFileNamePlaceAndCommentLiterally()
+        StoreBridge()
+        StoreCrane()
+        Sql("UPDATE Datasets SET Comment = 'load 50% [north]' WHERE Filename = 'CRANE_TRACK'")
+        Dataset("CRANE_TRACK")
+        Dim frm As Global.VM40MDB.frmMain = MainForm()
+
+        frm.txtFilter.Text = "north"
+        Assert.Equal(2, frm.bsDatasets.Count)
+        frm.txtFilter.Text = "50% [north]"
+        Assert.Equal("CRANE_TRACK", frm.bsDatasets(0)("Filename"))
+        Assert.Equal(1, frm.bsDatasets.Count)
+        frm.txtFilter.Text = "it's"
+        Assert.Equal(0, frm.bsDatasets.Count)
+        frm.txtFilter.Text = ""
+        Assert.Equal(2, frm.bsDatasets.Count)
+    End Sub
+
+    Private Function Scan() As Global.VM40MDB.frmLoadData
+        Dim frm As New Global.VM40MDB.frmLoadData
+        frm.Show()
+        WaitFor(Function() frm.lvDataSets.Items.Count = 3)
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub ScanListsTheMetersHeadFilesAndImportStoresTheCheckedOnesOnce()
+        Dim socat As Process = StartPort(Port, Memory)
+        Try
+            MainForm().Show()
+            Dim frm As Global.VM40MDB.frmLoadData = Scan()
+            Assert.Equal("Head files of VM40A #104233 (Site Meter North) @ /dev/ttyUSB0:", frm.lblDataSource.Text)
+            Assert.Equal({"No data", "2021/03/06 - 08:00:00", "2021/03/05 - 14:07:09"}, frm.lvDataSets.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.TrimEnd()))
+            Assert.Equal("File 0002: CRANE_TRACK", frm.lvDataSets.Items(1).SubItems(1).Text.TrimEnd())
+
+            frm.SelectAllToolStripMenuItem.PerformClick()
+            Assert.Equal(3, frm.lvDataSets.CheckedItems.Count)
+            frm.UnselectAllToolStripMenuItem.PerformClick()
+            Assert.Equal(0, frm.lvDataSets.CheckedItems.Count)
+            frm.lvDataSets.Items(2).Checked = True
+            frm.btnLoad.PerformClick()
+            Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Datasets"))
+            Assert.Equal(3, Sql("SELECT Measurements FROM Datasets WHERE Filename = 'BRIDGE_NORTH'"))
+            Assert.Equal(1, Sql("SELECT Warnings FROM Datasets WHERE Filename = 'BRIDGE_NORTH'"))
+            Assert.Equal("Building, short-term", Sql("SELECT Settings FROM Datasets WHERE Filename = 'BRIDGE_NORTH'"))
+            Assert.Equal("VM40A / #104233 / " & MonthName(3, True) & " 2021", Sql("SELECT Device FROM Datasets"))
+            Assert.Equal(DBNull.Value, Sql("SELECT YValue FROM Measurements WHERE TriggerEvent = '0-A'"))
+            Assert.Equal(DBNull.Value, Sql("SELECT Frequency FROM Measurements WHERE TriggerEvent = '0-A'"))
+
+            frm.SelectAllToolStripMenuItem.PerformClick()
+            frm.btnLoad.PerformClick()
+            Assert.Equal(3L, Sql("SELECT COUNT(*) FROM Datasets"))
+            Assert.Equal(5L, Sql("SELECT COUNT(*) FROM Measurements"))
+            Assert.Equal(0, Sql("SELECT Measurements FROM Datasets WHERE Filename = 'EMPTY_SLOT'"))
+            Assert.Equal(2, Sql("SELECT Measurements FROM Datasets WHERE Filename = 'CRANE_TRACK'"))
+            Assert.Equal(1, Sql("SELECT Alarms FROM Datasets WHERE Filename = 'CRANE_TRACK'"))
+            Assert.Equal(True, Sql("SELECT Vektor FROM Measurements WHERE Unit = 'm/s²' AND XValue = 1.73"))
+            Assert.Equal(3, MainForm().bsDatasets.Count)
+        Finally
+            StopPort(socat, Port)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ScanOfAMeterWithoutFilesSaysItHoldsNoData()
+        Dim socat As Process = StartPort(Port, "device: VM40A | Empty | V 2.10 | 104234 | Jan 2022" & vbLf)
+        Try
+            Dim strMessage As String = Nothing
+            WhenShown(Function(f) TypeOf f IsNot Global.VM40MDB.frmLoadData, Sub(f)
+                                                                                  strMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                                                                  f.Close()
+                                                                              End Sub)
+            Dim frm As New Global.VM40MDB.frmLoadData
+            frm.Show()
+            WaitFor(Function() strMessage IsNot Nothing)
+            Assert.Contains("The VM40 holds no data.", strMessage)
+            Assert.Equal(0, frm.lvDataSets.Items.Count)
+        Finally
+            StopPort(socat, Port)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GetDeviceIdOnAPortWhereNothingAnswersReturnsNoAnswer()
+        Dim strPort As String = Path.Combine(Path.GetTempPath(), "silent-" & Guid.NewGuid().ToString("N"))
+        Dim socat As Process = StartPort(strPort)
+        Try
+            Assert.Equal("NO ANSWER", Global.VM40MDB.GlobalerCode.GetDeviceID(strPort, "", "", "", "", Date.MinValue))
+        Finally
+            StopPort(socat, strPort)
+        End Try
+    End Sub
+
+End Class
