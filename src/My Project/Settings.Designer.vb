@@ -417,7 +417,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("0, 0, 1024, 700")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0, 0, 0, 0")>  _
         Public Property MainWindowBounds() As Global.System.Drawing.Rectangle
             Get
                 Return CType(Me("MainWindowBounds"),Global.System.Drawing.Rectangle)

@@ -72,13 +72,18 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub SaveImage(imageFileName As String, format As ImageFormat)
-            Using bmp As New Bitmap(Math.Max(Width, 100), Math.Max(Height, 100))
-                Using g As Graphics = Graphics.FromImage(bmp)
-                    Draw(g, New Rectangle(0, 0, bmp.Width, bmp.Height))
-                End Using
+            Using bmp As Bitmap = Render()
                 bmp.Save(imageFileName, format)
             End Using
         End Sub
+
+        Friend Function Render() As Bitmap
+            Dim bmp As New Bitmap(Math.Max(Width, 100), Math.Max(Height, 100))
+            Using g As Graphics = Graphics.FromImage(bmp)
+                Draw(g, New Rectangle(0, 0, bmp.Width, bmp.Height))
+            End Using
+            Return bmp
+        End Function
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             Draw(e.Graphics, ClientRectangle)
@@ -213,10 +218,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             chart = owner
         End Sub
 
-        ' Prints the chart on one page, after the print dialog when asked for.
+        ' Prints the chart as drawn on screen across the page's width, after the print dialog when asked for.
         Public Sub Print(showPrintDialog As Boolean)
             Using doc As New PrintDocument()
-                AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs) chart.Draw(e.Graphics, e.MarginBounds)
+                AddHandler doc.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
+                                              Using bmp As Bitmap = chart.Render()
+                                                  e.Graphics.DrawImage(bmp, e.MarginBounds.Left, e.MarginBounds.Top, e.MarginBounds.Width, CInt(e.MarginBounds.Width * bmp.Height / bmp.Width))
+                                              End Using
+                                          End Sub
                 If showPrintDialog Then
                     Using dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
                         If dlg.ShowDialog() <> DialogResult.OK Then Return
