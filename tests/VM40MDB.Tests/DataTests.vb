@@ -2,15 +2,7 @@
 Imports VM40MDB.VM40MDBDataSetTableAdapters
 
 Public Class DataTests
-    Implements IDisposable
-
-    Public Sub New()
-        NewDatabase()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
+    Inherits ProgramTest
 
     <Fact>
     Public Sub TableAdapterInsertsFillsUpdatesAndDeletesMeasurements()

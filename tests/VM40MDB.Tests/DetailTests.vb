@@ -3,16 +3,11 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports Microsoft.Reporting.WinForms
 
 Public Class DetailTests
-    Implements IDisposable
+    Inherits ProgramTest
 
     Public Sub New()
-        NewDatabase()
         StoreBridge()
         StoreCrane()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
     End Sub
 
     <Fact>

@@ -5,6 +5,19 @@ Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+' Each test starts on a new database and ends with the program's windows closed.
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected Sub New()
+        NewDatabase()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+End Class
+
 Friend Module TestSupport
 
     Friend ReadOnly BinDir As String = Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
@@ -116,7 +129,7 @@ Friend Module TestSupport
     ' socat joins a pseudo-terminal, linked as the given port, to the meter stand-in or to nothing.
     Friend Function StartPort(port As String, Optional memory As String = Nothing) As Process
         If File.Exists(port) OrElse Directory.Exists(port) Then File.Delete(port)
-        Dim strOther As String = "pty,raw,echo=0,link=" & port & ".other"
+        Dim strOther As String = "pty,raw,echo=0,link=" & OtherEnd(port)
         If memory IsNot Nothing Then
             Dim strMemory As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".vm40")
             File.WriteAllText(strMemory, memory)
@@ -124,15 +137,26 @@ Friend Module TestSupport
         End If
         Dim p As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & port & " " & strOther) With {.UseShellExecute = False})
         WaitFor(Function() File.Exists(port))
-        Thread.Sleep(300)
+        If memory IsNot Nothing Then
+            ' The meter has started once it answers.
+            Using sp As New IO.Ports.SerialPort(port) With {.ReadTimeout = 20000}
+                sp.Open()
+                sp.Write("#S" & vbCrLf)
+                sp.ReadTo(vbCr & "/")
+            End Using
+        End If
         Return p
+    End Function
+
+    Private Function OtherEnd(port As String) As String
+        Return Path.Combine(Path.GetTempPath(), Path.GetFileName(port) & ".other")
     End Function
 
     Friend Sub StopPort(p As Process, port As String)
         p.Kill()
         p.WaitForExit()
         File.Delete(port)
-        File.Delete(port & ".other")
+        File.Delete(OtherEnd(port))
     End Sub
 
 End Module

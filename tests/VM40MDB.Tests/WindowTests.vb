@@ -1,6 +1,6 @@
 ' The main window, the settings, and the scan and import through the meter stand-in.
 Public Class WindowTests
-    Implements IDisposable
+    Inherits ProgramTest
 
     Private Const Port As String = "/dev/ttyUSB0"
 
@@ -14,14 +14,6 @@ Public Class WindowTests
         "record: 06.03.21 08:00:00 | 0.310 | m/s² | 40 | (T)" & vbLf &
         "record: 06.03.21 08:10:00 | 1.730 | m/s² | 42 | W-A" & vbLf &
         "file: 0003 | EMPTY_SLOT | none | DIN 4150-3 | Building, short-term | 1-315Hz | Trigger" & vbLf
-
-    Public Sub New()
-        NewDatabase()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseAll()
-    End Sub
 
     <Fact>
     Public Sub SettingsShowTheStoredCompanyAndWindowModeAndOkStoresWhatWasTyped()
@@ -124,23 +116,39 @@ Public Class WindowTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ScanOfAMeterWithoutFilesSaysItHoldsNoData()
-        Dim socat As Process = StartPort(Port, "device: VM40A | Empty | V 2.10 | 104234 | Jan 2022" & vbLf)
+    ' Scans with the given port and gives the message that the scan shows.
+    Private Function ScanMessage(memory As String, ByRef frm As Global.VM40MDB.frmLoadData) As String
+        Dim socat As Process = StartPort(Port, memory)
         Try
             Dim strMessage As String = Nothing
-            WhenShown(Function(f) TypeOf f IsNot Global.VM40MDB.frmLoadData, Sub(f)
-                                                                                  strMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                                                                                  f.Close()
-                                                                              End Sub)
-            Dim frm As New Global.VM40MDB.frmLoadData
+            WhenShown(Function(f) TypeOf f IsNot Global.VM40MDB.frmLoadData,
+                      Sub(f)
+                          strMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                          f.Close()
+                      End Sub)
+            frm = New Global.VM40MDB.frmLoadData
             frm.Show()
             WaitFor(Function() strMessage IsNot Nothing)
-            Assert.Contains("The VM40 holds no data.", strMessage)
-            Assert.Equal(0, frm.lvDataSets.Items.Count)
+            Return strMessage
         Finally
             StopPort(socat, Port)
         End Try
+    End Function
+
+    <Fact>
+    Public Sub ScanOfAMeterWithoutFilesSaysItHoldsNoData()
+        Dim frm As Global.VM40MDB.frmLoadData = Nothing
+        Assert.Equal("The VM40 holds no data.", ScanMessage("device: VM40A | Empty | V 2.10 | 104234 | Jan 2022" & vbLf, frm))
+        Assert.Equal(0, frm.lvDataSets.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ScanWhereNoMeterAnswersSaysSo()
+        Dim frm As Global.VM40MDB.frmLoadData = Nothing
+        Dim strMessage As String = ScanMessage(Nothing, frm)
+        Assert.StartsWith("No VM40 answered on the serial ports:" & vbCrLf, strMessage)
+        Assert.Contains(vbLf & "/dev/ttyUSB0: NO ANSWER" & vbCr, strMessage)
+        Assert.Equal("No VM40 found. Connect the meter and click Refresh.", frm.lblDataSource.Text)
     End Sub
 
     <Fact>
