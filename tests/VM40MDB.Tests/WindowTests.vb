@@ -36,6 +36,19 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub MainWindowOpensAtTheSizeItHadWhenLastClosed()
+        Settings.MaximizedWindow = False
+        Settings.MainWindowBounds = New Rectangle(40, 50, 640, 480)
+        Using frm As New Global.VM40MDB.frmMain
+            frm.Show()
+            Assert.Equal(New Size(640, 480), frm.Size)
+            frm.Size = New Size(700, 500)
+            frm.Close()
+        End Using
+        Assert.Equal(New Size(700, 500), Settings.MainWindowBounds.Size)
+    End Sub
+
+    <Fact>
     Public Sub MainListShowsNewestFirstAndKeepsPlaceAndCommentEditedInDetails()
         StoreBridge()
         StoreCrane()
