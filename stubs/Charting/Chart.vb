@@ -2,7 +2,8 @@
 ' serves for net48 and whose Mono build throws in ChartAreas.Add. A plain renderer with only the members
 ' that VM40MDB uses: it draws the title, the Y axis title, the legend and each enabled series' points as
 ' columns along the time axis (side by side, or stacked), raises GetToolTipText for the column under the
-' mouse, saves what it draws as an image and prints it.
+' mouse, saves what it draws as an image and prints it. Like the real control, it redraws whenever what it
+' shows changes.
 Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing.Imaging
@@ -54,10 +55,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Private ReadOnly tip As New ToolTip()
         Private hitLast As HitTestResult
 
-        Public ReadOnly Property ChartAreas As New Collection(Of ChartArea)
+        Public ReadOnly Property ChartAreas As New ChartElementCollection(Of ChartArea)(Me)
         Public ReadOnly Property Legends As New Collection(Of Legend)
-        Public ReadOnly Property Series As New Collection(Of Series)
-        Public ReadOnly Property Titles As New Collection(Of Title)
+        Public ReadOnly Property Series As New ChartElementCollection(Of Series)(Me)
+        Public ReadOnly Property Titles As New ChartElementCollection(Of Title)(Me)
         Public ReadOnly Property Printing As PrintingManager
 
         Public Sub New()
@@ -236,18 +237,61 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
     End Class
 
+    ' What a chart holds and shows: a change to it makes the chart that holds it redraw.
+    Public MustInherit Class ChartElement
+        Friend Owner As Chart
+
+        Friend Sub Changed()
+            If Owner IsNot Nothing Then Owner.Invalidate()
+        End Sub
+    End Class
+
+    Public Class ChartElementCollection(Of T As ChartElement)
+        Inherits Collection(Of T)
+
+        Private ReadOnly chart As Chart
+
+        Friend Sub New(owner As Chart)
+            chart = owner
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
+            item.Owner = chart
+            MyBase.InsertItem(index, item)
+            item.Changed()
+        End Sub
+    End Class
+
     Public Class ChartArea
+        Inherits ChartElement
+
         Public Property Name As String
-        Public ReadOnly Property AxisX As New Axis
-        Public ReadOnly Property AxisY As New Axis
+        Public ReadOnly Property AxisX As New Axis(Me)
+        Public ReadOnly Property AxisY As New Axis(Me)
         Public ReadOnly Property CursorX As New Cursor
         Public ReadOnly Property CursorY As New Cursor
     End Class
 
     Public Class Axis
+        Private ReadOnly area As ChartArea
+        Private strTitle As String = ""
+
+        Friend Sub New(owner As ChartArea)
+            area = owner
+        End Sub
+
         Public Property IsLabelAutoFit As Boolean = True
-        Public Property Title As String = ""
         Public Property TitleFont As Font
+
+        Public Property Title As String
+            Get
+                Return strTitle
+            End Get
+            Set(value As String)
+                strTitle = value
+                area.Changed()
+            End Set
+        End Property
         Public ReadOnly Property LabelStyle As New LabelStyle
         Public ReadOnly Property MajorGrid As New Grid
         Public ReadOnly Property MinorGrid As New Grid
@@ -279,26 +323,88 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class Title
+        Inherits ChartElement
+
+        Private strText As String = ""
+
         Public Property Name As String
-        Public Property Text As String = ""
         Public Property Font As Font
+
+        Public Property Text As String
+            Get
+                Return strText
+            End Get
+            Set(value As String)
+                strText = value
+                Changed()
+            End Set
+        End Property
     End Class
 
     Public Class Series
+        Inherits ChartElement
+
+        Private strLegendText As String = ""
+        Private blnEnabled As Boolean = True
+        Private typeChart As SeriesChartType = SeriesChartType.Column
+
         Public Property Name As String
         Public Property ChartArea As String
         Public Property Legend As String
-        Public Property LegendText As String = ""
         Public Property Color As Color
-        Public Property Enabled As Boolean = True
-        Public Property ChartType As SeriesChartType = SeriesChartType.Column
         Public Property XValueType As ChartValueType
         Public Property YValueType As ChartValueType
-        Public ReadOnly Property Points As New DataPointCollection
+        Public ReadOnly Property Points As New DataPointCollection(Me)
+
+        Public Property LegendText As String
+            Get
+                Return strLegendText
+            End Get
+            Set(value As String)
+                strLegendText = value
+                Changed()
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean
+            Get
+                Return blnEnabled
+            End Get
+            Set(value As Boolean)
+                blnEnabled = value
+                Changed()
+            End Set
+        End Property
+
+        Public Property ChartType As SeriesChartType
+            Get
+                Return typeChart
+            End Get
+            Set(value As SeriesChartType)
+                typeChart = value
+                Changed()
+            End Set
+        End Property
     End Class
 
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
+
+        Private ReadOnly series As Series
+
+        Friend Sub New(owner As Series)
+            series = owner
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As DataPoint)
+            MyBase.InsertItem(index, item)
+            series.Changed()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            series.Changed()
+        End Sub
 
         ' Dates become OLE Automation dates; a missing value (DBNull) makes an empty point.
         Public Function AddXY(xValue As Object, yValue As Object) As Integer

@@ -82,11 +82,17 @@ Public Class DetailTests
         frm.GetType().GetMethod("msMeasurements_GetToolTipText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {chart, args})
         Assert.Equal("Z axis: 05.03.2021 - 14:08:41 | 5.6 mm/s", args.Text)
 
+        ' Each change is drawn at once, with no switch of tabs.
+        Dim redraws As Integer = 0
+        AddHandler chart.Invalidated, Sub() redraws += 1
         frm.tsmiHideYAxis.PerformClick()
         Assert.False(chart.Series(1).Enabled)
         Assert.Equal(0, chart.Series(1).Points.Count)
+        Assert.NotEqual(0, redraws)
+        redraws = 0
         frm.tsmiStackedColumns.PerformClick()
         Assert.Equal(SeriesChartType.StackedColumn, chart.Series(0).ChartType)
+        Assert.NotEqual(0, redraws)
     End Sub
 
     <Fact>
