@@ -282,6 +282,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Public Property IsLabelAutoFit As Boolean = True
         Public Property TitleFont As Font
+        Public ReadOnly Property LabelStyle As New LabelStyle
+        Public ReadOnly Property MajorGrid As New Grid
+        Public ReadOnly Property MinorGrid As New Grid
 
         Public Property Title As String
             Get
@@ -292,9 +295,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 area.Changed()
             End Set
         End Property
-        Public ReadOnly Property LabelStyle As New LabelStyle
-        Public ReadOnly Property MajorGrid As New Grid
-        Public ReadOnly Property MinorGrid As New Grid
     End Class
 
     Public Class LabelStyle
