@@ -172,6 +172,8 @@ Module GlobalerCode
         Try
             Try
                 Using serialPort = My.Computer.Ports.OpenSerialPort(ComPort)
+                    ' A meter that falls silent ends the read with a timeout error after intTimeout seconds.
+                    serialPort.ReadTimeout = intTimeout * 1000
                     serialPort.Write(strDataSelect & Chr(13) & Chr(10)) 'Zum testen auch lesbar auf VT-Terminal senden.
                     Dim BytCount As Integer = 0
                     Threading.Thread.Sleep(100)
@@ -442,12 +444,12 @@ Module GlobalerCode
                 End If
                 sqlResult.Close()
             End Using
-            ' The connection is closed on both paths. Query errors are swallowed, and whatever
-            ' rows were gathered are still written below.
+            ' The connection is closed on both paths. A query error goes to the caller, and no
+            ' file is written.
             connVM40MDB.Close()
         Catch ex As Exception
             connVM40MDB.Close()
-
+            Throw
         End Try
 
 
@@ -499,18 +501,14 @@ Module GlobalerCode
         ' Windows code page 1252, so output is byte-for-byte ANSI rather than UTF-8.
         encode = System.Text.Encoding.GetEncoding(1252)
 
-        Try
-            ' Overwrites any existing file. The header is written first, then one line per row.
-            ' Write errors are swallowed.
-            Dim sw As New System.IO.StreamWriter(Filename, False, encode)
+        ' Overwrites any existing file. The header is written first, then one line per row.
+        ' Write errors go to the caller, and the file is closed either way.
+        Using sw As New System.IO.StreamWriter(Filename, False, encode)
             sw.Write(tmpKopf)
             For Each tmpLine As String In allZeilen
                 sw.WriteLine(tmpLine)
             Next
-            sw.Close()
-        Catch ex As Exception
-
-        End Try
+        End Using
 
     End Sub
 

@@ -138,8 +138,9 @@ Public Class frmDetail
             daMeasurements.Fill(dtMeasurements)
             connVM40MDB.Close()
         Catch ex As Exception
-            ' On failure the table keeps whatever was filled before the error.
+            ' On failure the table keeps whatever was filled before the error, and the error is shown.
             connVM40MDB.Close()
+            MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         bsMeasurements = New BindingSource
@@ -294,7 +295,7 @@ Public Class frmDetail
                 End Using
             Catch ex As Exception
                 connVM40MDB.Close()
-
+                MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Else    ' Defaultwerte füllen
             txtDate.Text = "?"
@@ -600,7 +601,7 @@ Public Class frmDetail
         strFilter = ""
         ' T
         If chbxHideT.Checked Then
-            strFilter = strFilter & "Triggerevent NOT LIKE '(T)'"
+            strFilter = strFilter & "Triggerevent NOT LIKE '(T)' AND Triggerevent NOT LIKE 'END'"
         End If
 
         ' Sonstige
@@ -737,6 +738,7 @@ Public Class frmDetail
                             GlobalerCode.SaveDataAsText(drvData, frmSelection.FilterExpression, sfdExport.FileName, False, My.Settings.HeadFileData)
                     End Select
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If
@@ -756,7 +758,7 @@ Public Class frmDetail
                                              CType(My.Resources.strFrequencyRange, String) & ": " & txtFrequencyRange.Text & vbNewLine & _
                                              CType(My.Resources.strTriggermode, String) & ": " & txtTriggermode.Text & vbNewLine & _
                                              CType(My.Resources.strReportGenerated, String)                         ' Ausgabeliste festlegen
-        frmReportData.Anzahl_Messwerte = CInt(txtMeasurements.Text)                                                     ' Anzahl Messwerte übergeben
+        frmReportData.Anzahl_Messwerte = CInt(Val(txtMeasurements.Text))                                                ' Anzahl Messwerte übergeben
         rc = frmReportData.ShowDialog()                                                                                 ' Vorbereitungsfenster öffnen
         sName = lblDataset.Text                                                                                         ' Dateiname speichern
         If rc = DialogResult.OK Then

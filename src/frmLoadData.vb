@@ -202,7 +202,8 @@ Public Class frmLoadData
                 datDate = Nothing
                 ' A head entry is column based. Chars 0-30 are shown as the head file, 32-48 hold
                 ' the date or "No data", and everything from 50 on is shown as settings. An entry
-                ' shorter than 50 chars makes Substring throw.
+                ' shorter than 50 chars is incomplete and left out.
+                If p.Length < 50 Then Continue For
                 If Not p.Substring(32, 17).Contains("No data") Then
                     'add existing date
                     datDate = GetDate(p.Substring(32, 17))
@@ -291,8 +292,8 @@ Public Class frmLoadData
                                     End Try
                                     ' The fixed fields are method 50-61, settings 63-82, frequency
                                     ' range 84-90 and trigger mode 92-104. An entry shorter than
-                                    ' 105 chars throws here, and the catch below then skips the
-                                    ' insert.
+                                    ' 105 chars throws here, and the catch below then shows the
+                                    ' error and skips the insert.
                                     Dim strMethod As String = DeleteLastSpaces(strHeadDataString.Substring(50, 12))
                                     Dim strSettings As String = DeleteLastSpaces(strHeadDataString.Substring(63, 20))
                                     Dim strFreqRange As String = DeleteLastSpaces(strHeadDataString.Substring(84, 7))
@@ -333,6 +334,7 @@ Public Class frmLoadData
                                     End If
 
                                 Catch ex As Exception
+                                    MessageBox.Show(ex.Message, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
                             End If
 
@@ -394,7 +396,11 @@ Public Class frmLoadData
         'get the measurement data for the first file
         Dim MeasurementsData() As Byte = Nothing
         Thread.Sleep(1000)
-        GetVM40Data(strActiveComPort, MeasurementsData, DataSelector.VALUES, Me, Filenumber)
+        Dim strError As String = GetVM40Data(strActiveComPort, MeasurementsData, DataSelector.VALUES, Me, Filenumber)
+        If strError <> "" Then
+            MessageBox.Show(My.Resources.strConnectionLost & vbNewLine & strActiveComPort & ": " & strError, My.Application.Info.AssemblyName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         'Lade Messdaten...
         Dim strDataSourceBackup As String = lblDataSource.Text

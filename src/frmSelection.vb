@@ -17,6 +17,7 @@ Public Class frmSelection
         chbxHideT.Checked = My.Settings.HideTimeValues
         chbxHideOther.Checked = My.Settings.HideSlopingValues
         chbxHideWarnings.Checked = My.Settings.HideWarnings
+        chbxHideAlarms.Checked = My.Settings.HideAlarms
 
     End Sub
 
@@ -62,6 +63,7 @@ Public Class frmSelection
         My.Settings.HideTimeValues = chbxHideT.Checked
         My.Settings.HideSlopingValues = chbxHideOther.Checked
         My.Settings.HideWarnings = chbxHideWarnings.Checked
+        My.Settings.HideAlarms = chbxHideAlarms.Checked
 
     End Sub
 

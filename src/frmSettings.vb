@@ -36,10 +36,9 @@ Public Class frmSettings
     End Sub
 
     Private Sub ofdLogo_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ofdSettings.FileOk
-        pbLogo.ImageLocation = ofdSettings.FileName
-        ' The chosen path is stored here at once, and SaveSettings writes it again from
+        ' The chosen path is stored only when OK runs SaveSettings, which takes it from
         ' ImageLocation.
-        My.Settings.CompanyLogo = ofdSettings.FileName
+        pbLogo.ImageLocation = ofdSettings.FileName
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click

@@ -58,4 +58,13 @@ Public Class DataTests
         Assert.Equal(2, lines.Length)
     End Sub
 
+    <Fact>
+    Public Sub SaveDataAsTextReportsAFailedQueryOrWriteAndWritesNoFile()
+        StoreCrane()
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        Assert.ThrowsAny(Of Exception)(Sub() GlobalerCode.SaveDataAsText(Dataset("CRANE_TRACK"), "NoSuchColumn = 1", strFile, False, True))
+        Assert.False(File.Exists(strFile))
+        Assert.ThrowsAny(Of Exception)(Sub() GlobalerCode.SaveDataAsText(Dataset("CRANE_TRACK"), "", Path.Combine(strFile, "x.csv"), False, True))
+    End Sub
+
 End Class

@@ -157,4 +157,19 @@ Public Class DetailTests
         Assert.Equal(0, tc.TabPages.Count)
     End Sub
 
+    <Fact>
+    Public Sub ReportOfADatasetWithoutAMeasurementCountOpensItsDialog()
+        Sql("UPDATE Datasets SET Measurements = NULL WHERE Filename = 'CRANE_TRACK'")
+        Dim frm As Global.VM40MDB.frmDetail = OpenDetails("CRANE_TRACK")
+        Assert.Equal("-", frm.txtMeasurements.Text)
+        Dim count As Integer = -1
+        WhenShown(Function(f) TypeOf f Is Global.VM40MDB.frmReportData,
+                  Sub(f)
+                      count = CType(f, Global.VM40MDB.frmReportData).Anzahl_Messwerte
+                      f.Close()
+                  End Sub)
+        frm.btnOpenReport.PerformClick()
+        Assert.Equal(0, count)
+    End Sub
+
 End Class

@@ -117,6 +117,19 @@ Friend Module TestSupport
         tm.Start()
     End Sub
 
+    ' Closes the next message box that shows and hands on its text.
+    Friend Sub WhenMessageShown(take As Action(Of String))
+        Dim text As Reflection.FieldInfo = Nothing
+        WhenShown(Function(f)
+                      text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                      Return text IsNot Nothing
+                  End Function,
+                  Sub(f)
+                      take(CStr(text.GetValue(f)))
+                      f.Close()
+                  End Sub)
+    End Sub
+
     Friend Sub CloseAll()
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
             frm.Dispose()
@@ -148,7 +161,7 @@ Friend Module TestSupport
         Return p
     End Function
 
-    Private Function OtherEnd(port As String) As String
+    Friend Function OtherEnd(port As String) As String
         Return Path.Combine(Path.GetTempPath(), Path.GetFileName(port) & ".other")
     End Function
 

@@ -134,11 +134,7 @@ Public Class WindowTests
         Dim socat As Process = StartPort(Port, memory)
         Try
             Dim strMessage As String = Nothing
-            WhenShown(Function(f) TypeOf f IsNot Global.VM40MDB.frmLoadData,
-                      Sub(f)
-                          strMessage = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                          f.Close()
-                      End Sub)
+            WhenMessageShown(Sub(s) strMessage = s)
             frm = New Global.VM40MDB.frmLoadData
             frm.Show()
             WaitFor(Function() strMessage IsNot Nothing)
@@ -164,12 +160,40 @@ Public Class WindowTests
         Assert.Equal("No VM40 found. Connect the meter and click Refresh.", frm.lblDataSource.Text)
     End Sub
 
+    ' A head entry cut short by the meter is left out; the entries before it are listed.
     <Fact>
-    Public Sub GetDeviceIdOnAPortWhereNothingAnswersReturnsNoAnswer()
+    Public Sub HeadEntriesCutShortAreLeftOut()
+        Dim frm As New Global.VM40MDB.frmLoadData
+        Dim strHead As String = "/aFile 0001: " & "BRIDGE_NORTH".PadRight(20) & vbCr &
+                                "05.03.21 14:07:09 DIN 4150-3   Building, short-term 1-315Hz Time+Trigger  " & vbCr & "File 0002: CRANE" & vbCr & "/"
+        frm.GetType().GetMethod("ProcessHeadData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Text.Encoding.ASCII.GetBytes(strHead)})
+        Assert.Equal({"2021/03/05 - 14:07:09"}, frm.lvDataSets.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+    End Sub
+
+    ' Each read on a port where nothing answers ends, and the import of measurements says why.
+    <Fact>
+    Public Sub ReadsOnAPortWhereNothingAnswersEndInAnError()
         Dim strPort As String = Path.Combine(Path.GetTempPath(), "silent-" & Guid.NewGuid().ToString("N"))
         Dim socat As Process = StartPort(strPort)
         Try
             Assert.Equal("NO ANSWER", Global.VM40MDB.GlobalerCode.GetDeviceID(strPort, "", "", "", "", Date.MinValue))
+            Using meter As New FileStream(OtherEnd(strPort), FileMode.Open, FileAccess.Write)
+                ' Should a read wait on, an empty reply after 60 s ends it, so the test ends either way.
+                Using late As New Threading.Timer(Sub(o)
+                                                      meter.Write(Text.Encoding.ASCII.GetBytes("/a" & vbCr & "/"), 0, 4)
+                                                      meter.Flush()
+                                                  End Sub, Nothing, 60000, Threading.Timeout.Infinite)
+                    Dim frm As New Global.VM40MDB.frmLoadData
+                    Dim data As Byte() = Nothing
+                    Assert.Equal("The operation has timed out.", Global.VM40MDB.GlobalerCode.GetVM40Data(strPort, data, Global.VM40MDB.DataSelector.HEAD, frm))
+
+                    Dim strMessage As String = Nothing
+                    WhenMessageShown(Sub(s) strMessage = s)
+                    frm.GetType().GetField("strActiveComPort", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, strPort)
+                    frm.GetType().GetMethod("LoadMeasurements", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {"0001", 1})
+                    Assert.Equal("The connection to the VM40 was lost." & vbCrLf & strPort & ": The operation has timed out.", strMessage)
+                End Using
+            End Using
         Finally
             StopPort(socat, strPort)
         End Try
