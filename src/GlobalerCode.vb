@@ -348,7 +348,8 @@ Module GlobalerCode
                 If sqlResult.HasRows Then
                     sqlResult.ReadFirst()
                     ' VonBis becomes "first - last" measurement time, both in dd.MM.yyyy HH:mm:ss.
-                    VonBis = Format(sqlResult(0), "dd.MM.yyyy HH:mm:ss")
+                    ' A dataset without measurements has neither, and its period stays empty.
+                    If Not IsDBNull(sqlResult(0)) Then VonBis = Format(sqlResult(0), "dd.MM.yyyy HH:mm:ss")
                 End If
                 sqlResult.Close()
 
@@ -356,7 +357,7 @@ Module GlobalerCode
                 sqlResult = command.ExecuteResultSet(ResultSetOptions.Scrollable)
                 If sqlResult.HasRows Then
                     sqlResult.ReadFirst()
-                    VonBis = VonBis & " - " & Format(sqlResult(0), "dd.MM.yyyy HH:mm:ss")
+                    If Not IsDBNull(sqlResult(0)) Then VonBis = VonBis & " - " & Format(sqlResult(0), "dd.MM.yyyy HH:mm:ss")
                 End If
                 sqlResult.Close()
 

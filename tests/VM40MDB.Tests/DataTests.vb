@@ -59,9 +59,16 @@ Public Class DataTests
     End Sub
 
     <Fact>
-    Public Sub SaveDataAsTextReportsAFailedQueryOrWriteAndWritesNoFile()
+    Public Sub SaveDataAsTextWritesTheHeadOfAnEmptyDatasetAndNoFileOnAFailedQueryOrWrite()
         StoreCrane()
+        Sql("INSERT INTO Datasets (Date, Filename, FullHead, Measurements) VALUES (@p0, 'EMPTY_SLOT', 'EMPTY_SLOT', 0)", Now)
         Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        GlobalerCode.SaveDataAsText(Dataset("EMPTY_SLOT"), "", strFile, False, True)
+        Dim lines As String() = File.ReadAllLines(strFile, Text.Encoding.GetEncoding(1252))
+        Assert.Equal("Measurements:", lines(7))
+        Assert.Equal(8, lines.Length)
+        File.Delete(strFile)
+
         Assert.ThrowsAny(Of Exception)(Sub() GlobalerCode.SaveDataAsText(Dataset("CRANE_TRACK"), "NoSuchColumn = 1", strFile, False, True))
         Assert.False(File.Exists(strFile))
         Assert.ThrowsAny(Of Exception)(Sub() GlobalerCode.SaveDataAsText(Dataset("CRANE_TRACK"), "", Path.Combine(strFile, "x.csv"), False, True))
