@@ -114,7 +114,7 @@ Public Class frmDetail
 
         ' This text is reused as the window title, chart title, suggested file name and report
         ' name.
-        lblDataset.Text = CStr(My.Resources.strFile) & " " & _
+        lblDataset.Text = My.Resources.strFile & " " & _
                           txtFilename.Text & ": " & _
                           txtMethod.Text & " @" & _
                           txtFrequencyRange.Text & " (" & _
@@ -533,9 +533,9 @@ Public Class frmDetail
                 msMeasurements.ChartAreas(0).AxisY.TitleFont = font
                 ' Only "mm/s" is titled as velocity; any other unit is titled as acceleration.
                 If strUnit = "mm/s" Then
-                    msMeasurements.ChartAreas(0).AxisY.Title = CStr(My.Resources.strVelocity) & " [" & strUnit & "]"
+                    msMeasurements.ChartAreas(0).AxisY.Title = My.Resources.strVelocity & " [" & strUnit & "]"
                 Else
-                    msMeasurements.ChartAreas(0).AxisY.Title = CStr(My.Resources.strAcceleration) & " [" & strUnit & "]"
+                    msMeasurements.ChartAreas(0).AxisY.Title = My.Resources.strAcceleration & " [" & strUnit & "]"
                 End If
 
                 If Not bSumValues Then                                          ' Rohwerte
@@ -684,14 +684,14 @@ Public Class frmDetail
             Select Case True
                 Case e.HitTestResult.Series.Name = msMeasurements.Series(0).Name
                     If Not bSumValues Then                                          ' Rohwerte vs. Summenwerte
-                        str1 = CStr(My.Resources.strXAxis) & ": "
+                        str1 = My.Resources.strXAxis & ": "
                     Else
                         str1 = "Σ - " & My.Resources.strValue & ": "
                     End If
                 Case e.HitTestResult.Series.Name = msMeasurements.Series(1).Name
-                    str1 = CStr(My.Resources.strYAxis) & ": "
+                    str1 = My.Resources.strYAxis & ": "
                 Case e.HitTestResult.Series.Name = msMeasurements.Series(2).Name
-                    str1 = CStr(My.Resources.strZAxis) & ": "
+                    str1 = My.Resources.strZAxis & ": "
             End Select
 
             Try
@@ -704,7 +704,7 @@ Public Class frmDetail
                 ' The unit is cut from the axis title between "[" and "]", so this depends on the
                 ' title format set in UpdateChart. Without brackets the Substring throws and the
                 ' catch leaves the tooltip text unchanged.
-                e.Text = str1 & Format(CType(dt, Date), "dd.MM.yyyy - HH:mm:ss") & " | " & _
+                e.Text = str1 & Format(dt, "dd.MM.yyyy - HH:mm:ss") & " | " & _
                                 CType(dp.YValues(0), String) & " " & _
                                 msMeasurements.ChartAreas(0).AxisY.Title.Substring(msMeasurements.ChartAreas(0).AxisY.Title.IndexOf("[") + 1, _
                                                                                    msMeasurements.ChartAreas(0).AxisY.Title.IndexOf("]") - msMeasurements.ChartAreas(0).AxisY.Title.IndexOf("[") - 1)
@@ -751,13 +751,13 @@ Public Class frmDetail
         frmReportData.MeasurementPeriode = txtDate.Text + " - " + txtTime.Text                                          ' Datumsbereich übergeben
         frmReportData.Place = txtPlace.Text                                                                             ' Messplatz speichern
         frmReportData.MeasurementChain = "Triaxial Vibration Meter " & txtDevice.Text & vbNewLine & _
-                                             CType(My.Resources.strSerialNumber, String) & ": " & txtSerialnumber.Text & vbNewLine & _
-                                             CType(My.Resources.strCalibrationDate, String) & ": " & drvData("Device").ToString.Substring(drvData("Device").ToString.IndexOf("#") + 10) & vbNewLine & _
-                                             CType(My.Resources.strMesurementMethod, String) & ": " & txtMethod.Text & vbNewLine & _
-                                             CType(My.Resources.strSettings, String) & ": " & txtSettings.Text & vbNewLine & _
-                                             CType(My.Resources.strFrequencyRange, String) & ": " & txtFrequencyRange.Text & vbNewLine & _
-                                             CType(My.Resources.strTriggermode, String) & ": " & txtTriggermode.Text & vbNewLine & _
-                                             CType(My.Resources.strReportGenerated, String)                         ' Ausgabeliste festlegen
+                                             My.Resources.strSerialNumber & ": " & txtSerialnumber.Text & vbNewLine & _
+                                             My.Resources.strCalibrationDate & ": " & drvData("Device").ToString.Substring(drvData("Device").ToString.IndexOf("#") + 10) & vbNewLine & _
+                                             My.Resources.strMesurementMethod & ": " & txtMethod.Text & vbNewLine & _
+                                             My.Resources.strSettings & ": " & txtSettings.Text & vbNewLine & _
+                                             My.Resources.strFrequencyRange & ": " & txtFrequencyRange.Text & vbNewLine & _
+                                             My.Resources.strTriggermode & ": " & txtTriggermode.Text & vbNewLine & _
+                                             My.Resources.strReportGenerated                         ' Ausgabeliste festlegen
         frmReportData.Anzahl_Messwerte = CInt(Val(txtMeasurements.Text))                                                ' Anzahl Messwerte übergeben
         rc = frmReportData.ShowDialog()                                                                                 ' Vorbereitungsfenster öffnen
         sName = lblDataset.Text                                                                                         ' Dateiname speichern
