@@ -424,7 +424,7 @@ Public Class frmLoadData
             If strResponse.Contains("No data") Then Throw New ArgumentException
             strResponse = strResponse.Replace("/a", "")
             strMeasurementValues = strResponse.Split(Chr(13))
-            ' The first row is emptied so the loop below skips it, but it still counts toward the
+            ' The first row is emptied so the loop at 327 skips it, but it still counts toward the
             ' progress total.
             strMeasurementValues(0) = strMeasurementValues(0).Remove(0, strMeasurementValues(0).Length)
         Catch ex As Exception
@@ -494,15 +494,15 @@ Public Class frmLoadData
                                 End If
                                 If Not blnVektorOnly Then
                                     If intFreq <> -1 Then
-                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, YValue, ZValue, Unit, Frequency, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", " & strYValue & ", " & strZValue & ", @Unit, " & CType(intFreq, String) & ", @TriggerEvent, " & CType(0, String) & ")"
+                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, YValue, ZValue, Unit, Frequency, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", " & strYValue & ", " & strZValue & ", @Unit, " & CType(intFreq, String) & ", @TriggerEvent, 0)"
                                     Else
-                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, YValue, ZValue, Unit, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", " & strYValue & ", " & strZValue & ", @Unit, @TriggerEvent, " & CType(0, String) & ")"
+                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, YValue, ZValue, Unit, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", " & strYValue & ", " & strZValue & ", @Unit, @TriggerEvent, 0)"
                                     End If
                                 Else
                                     If intFreq <> -1 Then
-                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, Unit, Frequency, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", @Unit, " & CType(intFreq, String) & ", @TriggerEvent, " & CType(1, String) & ")"
+                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, Unit, Frequency, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", @Unit, " & CType(intFreq, String) & ", @TriggerEvent, 1)"
                                     Else
-                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, Unit, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", @Unit, @TriggerEvent, " & CType(1, String) & ")"
+                                        .CommandText = "INSERT INTO Measurements (DatasetID, Date, XValue, Unit, TriggerEvent, Vektor) VALUES (" & CType(DatasetID, String) & ", @Date, " & strXValue & ", @Unit, @TriggerEvent, 1)"
                                     End If
                                 End If
 
