@@ -170,7 +170,7 @@ Public Class frmLoadData
             ' Rows arrive separated by CR, and each head entry spans two consecutive rows, joined
             ' here with a space. The array gets one slot more than there are pairs. For example, 5
             ' rows give slots 0 to 2: pairs (0,1) and (2,3) fill slots 0 and 1, row 4 is dropped,
-            ' and slot 2 stays Nothing. VB compares Nothing equal to "", so the loop at 327 skips
+            ' and slot 2 stays Nothing. VB compares Nothing equal to "", so the loop below skips
             ' it.
             Dim strHeadRows() As String = strResponse.Split(Chr(13))
             ReDim strHeadfiles(strHeadRows.Length \ 2)
@@ -276,7 +276,7 @@ Public Class frmLoadData
                                     Try
                                         ' A file without a date is stored with the current time
                                         ' and blnCheckDate False, so no measurements are requested
-                                        ' and Measurements is set to 0 at 436. A date that fails
+                                        ' and Measurements is set to 0 below. A date that fails
                                         ' to parse also gets the current time, but blnCheckDate
                                         ' stays True.
                                         If Not strHeadDataString.Substring(32, 17).Contains("No data") Then
@@ -424,7 +424,7 @@ Public Class frmLoadData
             If strResponse.Contains("No data") Then Throw New ArgumentException
             strResponse = strResponse.Replace("/a", "")
             strMeasurementValues = strResponse.Split(Chr(13))
-            ' The first row is emptied so the loop at 327 skips it, but it still counts toward the
+            ' The first row is emptied so the loop below skips it, but it still counts toward the
             ' progress total.
             strMeasurementValues(0) = strMeasurementValues(0).Remove(0, strMeasurementValues(0).Length)
         Catch ex As Exception
